@@ -1,0 +1,13 @@
+Imports System.Drawing.Drawing2D
+Partial Public Class ircServerManager
+
+    Public Sub New()
+        ' Form base setup runs before InitializeComponent applies size, icon and title.
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+    End Sub
+
+End Class
