@@ -92,9 +92,9 @@ Module Globals
     ' Gets the path of the application.  Strips the EXE off.
     Public Function AppPath() As String
         Dim AppLoc As String = Assembly.GetExecutingAssembly().Location
-        ' Cuts the last backslash-separated segment and its backslash. C:\App\dnirc.exe (16 chars)
-        ' minus dnirc.exe (9) minus 1 keeps 6, giving C:\App with no trailing backslash.
-        Return sLeft(AppLoc, Len(AppLoc) - Len(Split(AppLoc, "\", -1, CompareMethod.Text)(UBound(Split(AppLoc, "\", -1, CompareMethod.Text)))) - 1)
+        ' Cuts the last segment and its directory separator. C:\App\dnirc.exe (16 chars) minus
+        ' dnirc.exe (9) minus 1 keeps 6, giving C:\App with no trailing separator.
+        Return sLeft(AppLoc, Len(AppLoc) - Len(Split(AppLoc, IO.Path.DirectorySeparatorChar, -1, CompareMethod.Text)(UBound(Split(AppLoc, IO.Path.DirectorySeparatorChar, -1, CompareMethod.Text)))) - 1)
     End Function
 
     ''' <summary>

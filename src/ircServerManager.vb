@@ -10,4 +10,8 @@ Partial Public Class ircServerManager
 
     End Sub
 
+    Private Sub ircServerManager_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        Globals.uircServerManager = False
+    End Sub
+
 End Class

@@ -243,4 +243,8 @@ Public Class ircNewConnection
         End If
         Me.Close()
     End Sub
+
+    Private Sub bServerManager_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bServerManager.Click
+        SpawnWindow("ircservermanager", fBase)
+    End Sub
 End Class
