@@ -47,9 +47,10 @@ Public Class ircServerWindow
 
     Private Sub clientIncomingData(ByVal Data As String)
         'We got something from the Network
+        If InvokeRequired Then Invoke(New Action(Of String)(AddressOf clientIncomingData), Data) : Exit Sub
 
         If Connected = False Then
-            Client.SendData("PASS SERVER_PASSWORD_PLACEHOLDER" + vbCrLf + "NICK " + dNick(CurrentNick) + vbCrLf + "USER " + dNick(CurrentNick) + " 0 * :" + dEmail + vbCrLf, False)
+            Client.SendData("PASS " + dPassword + vbCrLf + "NICK " + dNick(CurrentNick) + vbCrLf + "USER " + dNick(CurrentNick) + " 0 * :" + dEmail + vbCrLf, False)
             Connected = True
         Else
             Dim Line As Integer
@@ -108,8 +109,8 @@ Public Class ircServerWindow
                                 HaveOutput = False
                             Case "433"
 
-                                CurrentNick = CurrentNick + 1
-                                If CurrentNick <= 2 Then
+                                If CurrentNick < 2 Then
+                                    CurrentNick = CurrentNick + 1
                                     Client.SendData("NICK " + dNick(CurrentNick) + vbCrLf, False)
                                     Paneleer(True)
                                 Else
@@ -249,6 +250,7 @@ Public Class ircServerWindow
 
     Private Sub clientDisconnected()
         'Disconnected
+        If InvokeRequired Then Invoke(New Action(AddressOf clientDisconnected)) : Exit Sub
 
         Log("Disconnected!", True)
         swConnect.Enabled = True
@@ -454,7 +456,7 @@ Public Class ircServerWindow
     End Function
 
     Private Sub ircServerWindow_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        'We should kill children before we go.
+        'We should kill children and end our connection before we go.
 
         Dim I As Integer
         For I = 0 To UBound(Children)
@@ -464,6 +466,7 @@ Public Class ircServerWindow
             End If
         Next
 
+        If swDisconnect.Enabled Then Client.Disconnect()
         Paneleer(False)
         KillWindow("ircserverwindow", Myself)
     End Sub

@@ -1,0 +1,66 @@
+Public Class ServerWindowTests
+
+    <Fact>
+    Public Sub RegistersAnswersPingAndTriesEachNick()
+        Ui.Run(Sub()
+                   Using Server As New FakeServer()
+                       Dim Window As ircServerWindow = Server.Connect()
+                       Assert.Equal({"PASS secret", "NICK dnirc1", "USER dnirc1 0 * :" & Window.dEmail}, Server.Sent())
+                       Server.Send("PING :tok123")
+                       Ui.WaitFor(Function() Server.Has("PONG :tok123"), "PONG")
+                       Server.Send(":irc.test 433 * dnirc1 :Nickname already in use")
+                       Ui.WaitFor(Function() Server.Has("NICK dnirc2"), "second nick")
+                       Server.Send(":irc.test 433 * dnirc2 :Nickname already in use")
+                       Ui.WaitFor(Function() Server.Has("NICK dnirc3"), "third nick")
+                       Server.Send(":irc.test 433 * dnirc3 :Nickname already in use")
+                       Ui.WaitFor(Function() Window.sText.Text.Contains("All nicknames have been tried"), "the last nick")
+                       Window.Close()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AnswersCtcpListsChannelsAndCounts()
+        Ui.Run(Sub()
+                   Using Server As New FakeServer()
+                       Dim Window As ircServerWindow = Server.Connect()
+                       Dim Received As Long = ReceivedBytes, Sent As Long = SentBytes
+                       Server.Send(":bob!b@host PRIVMSG dnirc1 :" & Chr(1) & "VERSION" & Chr(1))
+                       Server.Send(":bob!b@host PRIVMSG dnirc1 :" & Chr(1) & "TIME" & Chr(1))
+                       Ui.WaitFor(Function() Server.Has("NOTICE bob :" & Chr(1) & "VERSION DNIRC"), "VERSION reply")
+                       Ui.WaitFor(Function() Server.Has("NOTICE bob :" & Chr(1) & "TIME The time here is"), "TIME reply")
+                       Window.Button1.PerformClick()
+                       Ui.WaitFor(Function() Server.Has("LIST"), "LIST")
+                       Server.Send(":irc.test 321 dnirc1 Channel :Users  Name")
+                       Server.Send(":irc.test 322 dnirc1 #chat 7 :All about it")
+                       Ui.WaitFor(Function() Window.cList.Items.Count = 1, "the channel list")
+                       Dim Row As ListViewItem = Window.cList.Items(0)
+                       Assert.Equal({"#chat", "7", "All about it"}, {Row.SubItems(1).Text, Row.SubItems(2).Text, Row.SubItems(3).Text})
+                       Assert.True(ReceivedBytes > Received And SentBytes > Sent)
+                       Window.Close()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DisconnectsAndTakesNoLineOnceClosed()
+        Ui.Run(Sub()
+                   Using Server As New FakeServer()
+                       Dim Window As ircServerWindow = Server.Connect()
+                       Window.swDisconnect.PerformClick()
+                       Assert.Contains("Disconnected!", Window.sText.Text)
+                       Assert.True(Window.swConnect.Enabled)
+                       Ui.WaitFor(Function() Server.Closed, "the connection to end")
+                       Window.Close()
+                   End Using
+                   Using Server As New FakeServer()
+                       Dim Window As ircServerWindow = Server.Connect()
+                       Window.Close()
+                       Ui.WaitFor(Function() Server.Closed, "the connection to end")
+                       Server.Send(":irc.test NOTICE dnirc1 :too late")
+                       Ui.WaitFor(Function() Window.IsDisposed, "the window to go")
+                   End Using
+               End Sub)
+    End Sub
+
+End Class
