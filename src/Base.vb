@@ -90,8 +90,14 @@ Public Class Base
             ' Do a search to see if a record exists
             For cnt = 0 To panIndex.Length - 1
                 If panTarget(cnt) Is Incoming Then
-                    ' If it exists, delete it
-                    PanelDisp.Panels.Remove(PanelDisp.Panels(panIndex(cnt)))
+                    ' If it exists, delete it; the panels after it move down one place
+                    Dim Removed As Integer = panIndex(cnt)
+                    PanelDisp.Panels.Remove(PanelDisp.Panels(Removed))
+                    ' Mono's status bar does not repaint itself after a removal
+                    PanelDisp.Refresh()
+                    For Later As Integer = 0 To panIndex.Length - 1
+                        If panIndex(Later) > Removed Then panIndex(Later) -= 1
+                    Next
                     Exit For
                 End If
             Next

@@ -157,7 +157,7 @@ Partial Public Class ircChatWindow
             Next
             Box.SelectionStart = len3
             len1 = U(z).Length + 1
-            Box.SelectionLength = U(z).Length + 1
+            Box.SelectionLength = U(z).Length
 
             ' Every line is recolored on each call. Lines without Name, matched
             ' case-insensitively, are reset to black.
@@ -224,6 +224,7 @@ Partial Public Class ircChatWindow
 
         Mydad.ChatSend("PART " & Me.MyChannel & " :Client chose to leave the channel." & Chr(13) & Chr(10))
         Me.Paneleer(0)
+        Mydad.KillChild(Me)
     End Sub
 
     Private Sub ircChatWindow_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

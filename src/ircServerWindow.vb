@@ -93,8 +93,8 @@ Public Class ircServerWindow
 
                                 If NamesChat IsNot Nothing Then
                                     Dim I As Integer
-                                    For I = 0 To UBound(Split(Names, " ")) - 1
-                                        NamesChat.AddName(Split(Names, " ")(I))
+                                    For I = 0 To UBound(Split(Trim(Names), " "))
+                                        NamesChat.AddName(Split(Trim(Names), " ")(I))
                                     Next
                                 Else
                                     MsgBox("Names provided but no channel window was in existance.")
@@ -185,15 +185,16 @@ Public Class ircServerWindow
                                     JoinChat.Log("[JOIN]  " & JoinNick & " [" & PrefixHost(ThisLine) & "] has joined channel " & JoinChat.MyChannel & ".", True, True)
                                 End If
                             Case "PART"
+                                Dim PartNick As String
+                                PartNick = PrefixNick(ThisLine)
+
+                                ' Our own PART comes back after its window has closed.
+                                If PartNick = dNick(CurrentNick) Then Exit Select
+
                                 Dim PartChat As ircChatWindow
                                 PartChat = CType(FindChildByName(Split(ThisLine, " ")(2)), ircChatWindow)
 
                                 If PartChat IsNot Nothing Then
-                                    Dim PartNick As String
-                                    PartNick = PrefixNick(ThisLine)
-
-                                    If PartNick = dNick(CurrentNick) Then Exit Select
-
                                     PartChat.RemoveName(PartNick)
                                     PartChat.DiscreteListManipulation(False, PartNick)
 
@@ -302,7 +303,7 @@ Public Class ircServerWindow
     End Function
 
     Public Function AddChild(ByVal TheWindow As Form)
-        If UBound(Children) = 0 And Children(0) Is Nothing Then
+        If UBound(Children) = 0 AndAlso Children(0) Is Nothing Then
             Children(UBound(Children)) = CType(TheWindow, ircChatWindow)
             Exit Function
         End If
@@ -459,7 +460,7 @@ Public Class ircServerWindow
         'We should kill children and end our connection before we go.
 
         Dim I As Integer
-        For I = 0 To UBound(Children)
+        For I = UBound(Children) To 0 Step -1
             If Children(I) IsNot Nothing Then
                 KillWindow("ircchatwindow", Children(I))
                 Children(I).Close()

@@ -1,0 +1,101 @@
+Public Class ChatWindowTests
+
+    Private Shared Function Users(ByVal Chat As ircChatWindow) As String()
+        Return Chat.uList.Items.Cast(Of ListViewItem).Select(Function(Item) Item.Text).ToArray()
+    End Function
+
+    Private Shared Function ColourOf(ByVal Chat As ircChatWindow, ByVal Text As String) As Color
+        Chat.sText.Select(Chat.sText.Text.IndexOf(Text), Text.Length)
+        Return Chat.sText.SelectionColor
+    End Function
+
+    ' Joins Channel with bob and carol in it, as a server that ends NAMES without a space answers.
+    Private Shared Function Join(ByVal Server As FakeServer, ByVal Window As ircServerWindow, Optional ByVal Channel As String = "#chan") As ircChatWindow
+        Server.Send(":dnirc1!u@host JOIN :" & Channel)
+        Server.Send(":irc.test 353 dnirc1 = " & Channel & " :@dnirc1 bob carol")
+        Server.Send(":irc.test 366 dnirc1 " & Channel & " :End of NAMES list")
+        Dim Chat As ircChatWindow = CType(Window.FindChildByName(Channel), ircChatWindow)
+        Ui.WaitFor(Function() Chat.uList.Items.Count = 3, "the names")
+        Return Chat
+    End Function
+
+    <Fact>
+    Public Sub KeepsTheUserListFromNamesJoinPartAndQuit()
+        Ui.Run(Sub()
+                   Using Server As New FakeServer()
+                       Dim Window As ircServerWindow = Server.Connect()
+                       Dim Chat As ircChatWindow = Join(Server, Window)
+                       Assert.Equal({"@dnirc1", "bob", "carol"}, Users(Chat))
+                       Server.Send(":dave!d@host JOIN :#chan")
+                       Server.Send(":bob!b@host PART #chan :see you")
+                       Server.Send(":carol!c@host QUIT :gone home")
+                       Ui.WaitFor(Function() Chat.sText.Text.Contains("[QUIT]"), "the QUIT")
+                       Assert.Equal({"@dnirc1", "dave"}, Users(Chat))
+                       Assert.Contains("[JOIN]  dave [d@host] has joined channel #chan.", Chat.sText.Text)
+                       Assert.Contains("[PART]  bob [b@host] has left channel #chan. (see you)", Chat.sText.Text)
+                       Assert.Contains("[QUIT]  carol [c@host] has left channel #chan. (gone home)", Chat.sText.Text)
+                       Window.Close()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ShowsMessagesAndRedLinesThatNameMe()
+        Ui.Run(Sub()
+                   Using Server As New FakeServer()
+                       Dim Window As ircServerWindow = Server.Connect()
+                       Dim Chat As ircChatWindow = Join(Server, Window)
+                       Server.Send(":bob!b@host PRIVMSG #chan :hello dnirc1 there")
+                       Server.Send(":bob!b@host PRIVMSG #chan :plain words")
+                       Ui.WaitFor(Function() Chat.sText.Text.Contains("<bob> plain words"), "the messages")
+                       Assert.Equal(Color.Red.ToArgb(), ColourOf(Chat, "<bob> hello dnirc1 there").ToArgb())
+                       Assert.Equal(Color.Black.ToArgb(), ColourOf(Chat, "<bob> plain words").ToArgb())
+                       Window.Close()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SendsWhatIsTypedAndPartsWhenClosed()
+        Ui.Run(Sub()
+                   Using Server As New FakeServer()
+                       Dim Window As ircServerWindow = Server.Connect()
+                       Dim Chat As ircChatWindow = Join(Server, Window)
+                       Chat.cText.Text = "first" & vbCrLf & vbCrLf & "second"
+                       GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Chat.cText, New Object() {New KeyEventArgs(Keys.Enter)})
+                       Ui.WaitFor(Function() Server.Has("PRIVMSG #chan :second"), "the second line")
+                       Assert.Equal({"PRIVMSG #chan :first", "PRIVMSG #chan :second"}, Server.Sent().Where(Function(Line) Line.StartsWith("PRIVMSG")))
+                       Assert.Contains("<dnirc1> first", Chat.sText.Text)
+                       Chat.Close()
+                       Ui.WaitFor(Function() Server.Has("PART #chan :"), "the PART")
+                       Assert.DoesNotContain(fBase.PanelDisp.Panels.Cast(Of StatusBarPanel), Function(Panel) Panel.Text = "#chan")
+                       Window.Close()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpensAgainAfterClosingAndClosesWithItsServer()
+        Ui.Run(Sub()
+                   Using Server As New FakeServer()
+                       Dim Window As ircServerWindow = Server.Connect()
+                       Dim First As ircChatWindow = Join(Server, Window)
+                       First.Close()
+                       Server.Send(":dnirc1!u@host PART #chan :Client chose to leave the channel.")
+                       Ui.WaitFor(Function() Window.sText.Text.Contains("PART #chan"), "our PART back")
+                       Assert.DoesNotContain(fBase.MdiChildren, Function(Child) Child.Text.StartsWith("#chan"))
+                       Dim Again As ircChatWindow = Join(Server, Window)
+                       Assert.NotSame(First, Again)
+                       Assert.Contains("[JOIN]  dnirc1", Again.sText.Text)
+                       Dim Other As ircChatWindow = Join(Server, Window, "#more")
+                       Again.Close()
+                       Dim Third As ircChatWindow = Join(Server, Window, "#third")
+                       Assert.Equal({"#more", "#third"}, fBase.PanelDisp.Panels.Cast(Of StatusBarPanel).Select(Function(Panel) Panel.Text).Where(Function(Text) Text.StartsWith("#")))
+                       Window.Close()
+                       Assert.True(Other.IsDisposed And Third.IsDisposed)
+                       Assert.DoesNotContain(fBase.PanelDisp.Panels.Cast(Of StatusBarPanel), Function(Panel) Panel.Text.StartsWith("#"))
+                   End Using
+               End Sub)
+    End Sub
+
+End Class
