@@ -39,6 +39,20 @@ Friend Class FakeServer
         Return fircServerWindow(Index)
     End Function
 
+    ''' <summary>
+    ''' Runs Body on the forms' thread with a server window connected to a new server, then
+    ''' closes the window if Body has not.
+    ''' </summary>
+    Public Shared Sub Session(ByVal Body As Action(Of FakeServer, ircServerWindow))
+        Ui.Run(Sub()
+                   Using Server As New FakeServer()
+                       Dim Window As ircServerWindow = Server.Connect()
+                       Body(Server, Window)
+                       If Not Window.IsDisposed Then Window.Close()
+                   End Using
+               End Sub)
+    End Sub
+
     ' The client ends its lines with CR alone, so either break ends a line.
     Private Sub Receive()
         Dim Buffer(4095) As Byte
