@@ -136,6 +136,8 @@ Partial Public Class ircChatWindow
 
         Next
         Me.cText.Text = Nothing
+        ' The handled Enter must not reach the box, or it leaves a line break there.
+        e.SuppressKeyPress = True
 
     End Sub
     Public Function ColorIt2(ByVal Box As RichTextBox, ByVal Name As String, ByVal Color As Color) As RichTextBox

@@ -9,6 +9,16 @@ Public Class ChatWindowTests
         Return Chat.sText.SelectionColor
     End Function
 
+    ' Types Keys into the chat's input through the box's own message handling, as a keyboard does.
+    ' Each key is a WM_KEYDOWN then a WM_CHAR; vbCr is Enter.
+    Private Shared Sub Type(ByVal Chat As ircChatWindow, ByVal Keys As String)
+        Dim WndProc As Reflection.MethodInfo = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each Key As Char In Keys
+            WndProc.Invoke(Chat.cText, New Object() {Message.Create(Chat.cText.Handle, &H100, New IntPtr(AscW(Char.ToUpper(Key))), IntPtr.Zero)})
+            WndProc.Invoke(Chat.cText, New Object() {Message.Create(Chat.cText.Handle, &H102, New IntPtr(AscW(Key)), IntPtr.Zero)})
+        Next
+    End Sub
+
     ' Joins Channel with bob and carol in it, as a server that ends NAMES without a space answers.
     Private Shared Function Join(ByVal Server As FakeServer, ByVal Window As ircServerWindow, Optional ByVal Channel As String = "#chan") As ircChatWindow
         Server.Send(":dnirc1!u@host JOIN :" & Channel)
@@ -52,9 +62,10 @@ Public Class ChatWindowTests
         FakeServer.Session(Sub(Server, Window)
                                Dim Chat As ircChatWindow = Join(Server, Window)
                                Chat.cText.Text = "first" & vbCrLf & vbCrLf & "second"
-                               GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Chat.cText, New Object() {New KeyEventArgs(Keys.Enter)})
-                               Ui.WaitFor(Function() Server.Has("PRIVMSG #chan :second"), "the second line")
-                               Assert.Equal({"PRIVMSG #chan :first", "PRIVMSG #chan :second"}, Server.Sent().Where(Function(Line) Line.StartsWith("PRIVMSG")))
+                               Type(Chat, vbCr)
+                               Type(Chat, "third line" & vbCr)
+                               Ui.WaitFor(Function() Server.Has("PRIVMSG #chan :third"), "the third line")
+                               Assert.Equal({"PRIVMSG #chan :first", "PRIVMSG #chan :second", "PRIVMSG #chan :third line"}, Server.Sent().Where(Function(Line) Line.StartsWith("PRIVMSG")))
                                Assert.Contains("<dnirc1> first", Chat.sText.Text)
                                Chat.Close()
                                Ui.WaitFor(Function() Server.Has("PART #chan :"), "the PART")
