@@ -79,7 +79,7 @@ Public Class Base
             ' Set the width
             p.Width = 150
             ' Set the icon
-            Dim i As New Icon(System.Environment.CurrentDirectory & "\irc_noactivity.ico")
+            Dim i As New Icon(AppPath() & "\irc_noactivity.ico")
             p.Icon = i
             ' Record the Index of the panel so we can reference it later
             panIndex(panIndex.Length - 1) = PanelDisp.Panels.IndexOf(p)
@@ -90,9 +90,10 @@ Public Class Base
             ' Do a search to see if a record exists
             For cnt = 0 To panIndex.Length - 1
                 If panTarget(cnt) Is Incoming Then
-                    ' If it exists, delete it; the panels after it move down one place
+                    ' If it exists, delete it and its record; the panels after it move down one place
                     Dim Removed As Integer = panIndex(cnt)
                     PanelDisp.Panels.Remove(PanelDisp.Panels(Removed))
+                    panTarget(cnt) = Nothing
                     ' Mono's status bar does not repaint itself after a removal
                     PanelDisp.Refresh()
                     For Later As Integer = 0 To panIndex.Length - 1

@@ -19,7 +19,7 @@ Partial Public Class ircChatWindow
     Public Function DrawUsers()
         Dim z As Integer
         ' An empty user list is the one-slot array holding Nothing, so there is nothing to draw.
-        If Me.MyUsers.Length = 1 And Me.MyUsers(0) = Nothing Then Exit Function
+        If Me.MyUsers.Length = 1 AndAlso Me.MyUsers(0) = Nothing Then Exit Function
 
         uList.Items.Clear()
         For z = 0 To Me.MyUsers.Length - 1
@@ -45,7 +45,7 @@ Partial Public Class ircChatWindow
     Public Function AddName(ByVal Name As String)
 
         ' The first name fills the placeholder slot instead of growing the array.
-        If Me.MyUsers.Length = 1 And Me.MyUsers(0) = Nothing Then
+        If Me.MyUsers.Length = 1 AndAlso Me.MyUsers(0) = Nothing Then
             Me.MyUsers(0) = Name
         Else
             ReDim Preserve Me.MyUsers(Me.MyUsers.Length)
@@ -66,7 +66,7 @@ Partial Public Class ircChatWindow
             End If
         Next
 
-        ReDim Preserve Me.MyUsers(Me.MyUsers.Length - 2)
+        If KillFlag Then ReDim Preserve Me.MyUsers(Me.MyUsers.Length - 2)
     End Function
 
     Public Function DoesNameExist(ByVal Name As String)

@@ -143,9 +143,9 @@ Public Class ircServerWindow
                                         'Checking the CTCP userinfo.
                                         Client.SendData("NOTICE " & Name & " :" & Chr(1) & "USERINFO DNIRC" & Chr(1) & vbCrLf, False)
 
-                                    ElseIf Command = Chr(1) & "PING" & Chr(1) Then
-                                        'just embarassing PING!
-                                        Client.SendData("NOTICE " & Name & " :" & Chr(1) & "PING " & Chr(1) & vbCrLf, False)
+                                    ElseIf sLeft(Command, 5) = Chr(1) & "PING" Then
+                                        'just embarassing PING! Its argument goes back as it came.
+                                        Client.SendData("NOTICE " & Name & " :" & Chr(1) & "PING " & Mid(Replace(Command, Chr(1), ""), 6) & Chr(1) & vbCrLf, False)
 
                                     ElseIf Command = Chr(1) & "FINGER" & Chr(1) Then
                                         Client.SendData("NOTICE " & Name & " :" & Chr(1) & "FINGER FINGER FINGER FINGER " & Chr(1) & vbCrLf, False)
@@ -475,7 +475,7 @@ Public Class ircServerWindow
 
 #Region "Complete uselessness"
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Client.SendData("LIST" + vbCrLf, False)
+        If Connected Then Client.SendData("LIST" + vbCrLf, False)
     End Sub
 
     Private Sub cList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cList.SelectedIndexChanged

@@ -213,8 +213,9 @@ Public Class ircNewConnection
     End Sub
 
     Private Sub bConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bConnect.Click
-        ' Needs both a network and a server selected, because the selected positions index nName
-        ' and sIndex directly.
+        ' Does nothing until a server is selected, because the selected positions index nName and
+        ' sIndex directly.
+        If Me.sServers.SelectedIndex < 0 Then Exit Sub
         Dim mySrv As ircServerWindow = DirectCast(SpawnWindow("ircserverwindow", fBase), ircServerWindow)
         With mySrv
             .dNick(0) = Me.unPrimary.Text

@@ -92,10 +92,10 @@ Public Class syncWinClient
         ByteData = System.Text.Encoding.Default.GetBytes(Data.ToCharArray())
 
         If ExtraInfo = True Then
-            Dim i As Integer = Client.Send(ByteData, ByteData.Length - 1, System.Net.Sockets.SocketFlags.None)
+            Dim i As Integer = Client.Send(ByteData, ByteData.Length, System.Net.Sockets.SocketFlags.None)
             RaiseEvent DebuggingInformation("SendData:" + Chr(13) + Chr(10) + CStr(i))
         Else
-            Client.Send(ByteData, ByteData.Length - 1, System.Net.Sockets.SocketFlags.None)
+            Client.Send(ByteData, ByteData.Length, System.Net.Sockets.SocketFlags.None)
         End If
         RaiseEvent SentData(ByteData.Length)
     End Function

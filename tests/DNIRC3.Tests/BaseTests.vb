@@ -35,4 +35,19 @@ Public Class BaseTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub AWindowDockedAgainGetsAPanelOfItsOwn()
+        Ui.Run(Sub()
+                   Dim First As New Object(), Second As New Object()
+                   fBase.PanelManager(First, True, "first")
+                   fBase.PanelManager(Second, True, "second")
+                   fBase.PanelManager(First, False)
+                   fBase.PanelManager(First, True, "first again")
+                   fBase.PanelManager(Second, True, "second renamed")
+                   Assert.Equal({"second renamed", "first again"}, fBase.PanelDisp.Panels.Cast(Of StatusBarPanel).Select(Function(Panel) Panel.Text))
+                   fBase.PanelManager(First, False)
+                   fBase.PanelManager(Second, False)
+               End Sub)
+    End Sub
+
 End Class

@@ -34,6 +34,7 @@ Public Class ChatWindowTests
         FakeServer.Session(Sub(Server, Window)
                                Dim Chat As ircChatWindow = Join(Server, Window)
                                Assert.Equal({"@dnirc1", "bob", "carol"}, Users(Chat))
+                               Server.Send(":eve!e@host PART #chan :never listed")
                                Server.Send(":dave!d@host JOIN :#chan")
                                Server.Send(":bob!b@host PART #chan :see you")
                                Server.Send(":carol!c@host QUIT :gone home")
@@ -42,6 +43,14 @@ Public Class ChatWindowTests
                                Assert.Contains("[JOIN]  dave [d@host] has joined channel #chan.", Chat.sText.Text)
                                Assert.Contains("[PART]  bob [b@host] has left channel #chan. (see you)", Chat.sText.Text)
                                Assert.Contains("[QUIT]  carol [c@host] has left channel #chan. (gone home)", Chat.sText.Text)
+                               ' The only user leaves, and then another one comes.
+                               Server.Send(":dnirc1!u@host JOIN :#quiet")
+                               Server.Send(":dave!d@host JOIN :#quiet")
+                               Server.Send(":dave!d@host PART #quiet :bye")
+                               Server.Send(":irc.test 366 dnirc1 #quiet :End of NAMES list")
+                               Server.Send(":erin!e@host JOIN :#quiet")
+                               Dim Quiet As ircChatWindow = CType(Window.FindChildByName("#quiet"), ircChatWindow)
+                               Ui.WaitFor(Function() Users(Quiet).SequenceEqual({"erin"}), "erin in #quiet")
                            End Sub)
     End Sub
 

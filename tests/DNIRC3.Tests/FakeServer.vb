@@ -53,7 +53,7 @@ Friend Class FakeServer
                End Sub)
     End Sub
 
-    ' The client ends its lines with CR alone, so either break ends a line.
+    ' A line ends with CR LF, as IRC has it.
     Private Sub Receive()
         Dim Buffer(4095) As Byte
         Dim Pending As String = ""
@@ -61,7 +61,7 @@ Friend Class FakeServer
             Dim Count As Integer = Peer.Receive(Buffer)
             If Count = 0 Then Exit Do
             Pending &= Text.Encoding.Default.GetString(Buffer, 0, Count)
-            Dim Parts() As String = Pending.Split(ControlChars.Cr, ControlChars.Lf)
+            Dim Parts() As String = Pending.Split({vbCrLf}, StringSplitOptions.None)
             SyncLock Lines
                 Lines.AddRange(Parts.Take(Parts.Length - 1).Where(Function(Part) Part <> ""))
             End SyncLock

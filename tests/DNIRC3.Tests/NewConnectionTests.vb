@@ -17,6 +17,8 @@ Public Class NewConnectionTests
                    Assert.Equal({"three"}, Items(Dialog.sServers))
                    Dialog.sNetworks.SelectedIndex = 2
                    Assert.Empty(Items(Dialog.sServers))
+                   Dialog.bConnect.PerformClick()
+                   Assert.True(Dialog.Visible)
                    Dialog.Close()
                End Sub)
     End Sub
@@ -41,6 +43,7 @@ Public Class NewConnectionTests
                    Assert.Equal({"first", "second", "third", "me@irc.example", "pw"}, {Window.dNick(0), Window.dNick(1), Window.dNick(2), Window.dEmail, Window.dPassword})
                    Assert.Contains(fBase.PanelDisp.Panels.Cast(Of StatusBarPanel), Function(Panel) Panel.Text = "two.irc.example:first")
                    Assert.False(uircNewConnection)
+                   Window.Button1.PerformClick()
                    Window.Close()
                End Sub)
     End Sub
