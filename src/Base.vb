@@ -54,7 +54,6 @@ Public Class Base
     ''' </summary>
     Public Function PanelManager(ByVal Incoming As Object, ByVal Mode As Boolean, Optional ByVal Text As String = "")
         Dim cnt As Integer
-        Dim retVal As Boolean = False
 
         If Mode Then
             ' If mode = true

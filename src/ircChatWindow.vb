@@ -141,16 +141,11 @@ Partial Public Class ircChatWindow
 
     End Sub
     Public Function ColorIt2(ByVal Box As RichTextBox, ByVal Name As String, ByVal Color As Color) As RichTextBox
-        Dim z, len1, len2, len3, z2 As Integer
+        Dim z, len3, z2 As Integer
         Dim U() As String
-        Dim r As Integer
 
-        r = Split(Box.Text.ToLower, Name.ToLower, , vbTextCompare).Length
-
-        ReDim U(UBound(Split(Box.Text, Chr(10), , vbTextCompare)))
         U = Split(Box.Text, Chr(10), , vbTextCompare)
         For z = 0 To U.Length - 1
-            len2 = 0
             len3 = 0
             ' A line's start offset is the total length of the earlier lines plus one newline
             ' each. For lines "ab" and "cde", the second starts at 3.
@@ -158,7 +153,6 @@ Partial Public Class ircChatWindow
                 len3 = len3 + U(z2).Length + 1
             Next
             Box.SelectionStart = len3
-            len1 = U(z).Length + 1
             Box.SelectionLength = U(z).Length
 
             ' Every line is recolored on each call. Lines without Name, matched
@@ -168,22 +162,16 @@ Partial Public Class ircChatWindow
         Return Box
     End Function
     Public Sub ColorIt(ByVal Box As RichTextBox, ByVal Name As String, ByVal Color As Color)
-        Dim z, len1, len2, len3, z2 As Integer
+        Dim z, len3, z2 As Integer
         Dim U() As String
-        Dim r As Integer
 
-        r = Split(Box.Text.ToLower, Name.ToLower, , vbTextCompare).Length
-
-        ReDim U(UBound(Split(Box.Text, Chr(10), , vbTextCompare)))
         U = Split(Box.Text, Chr(10), , vbTextCompare)
         For z = 0 To U.Length - 1
-            len2 = 0
             len3 = 0
             For z2 = 0 To z - 1
                 len3 = len3 + U(z2).Length + 1
             Next
             Box.SelectionStart = len3
-            len1 = U(z).Length + 1
             Box.SelectionLength = U(z).Length + 1
 
             If Split(U(z).ToLower, Name.ToLower, , vbTextCompare).Length > 1 Then Box.SelectionColor = Color Else Box.SelectionColor = Color.Black

@@ -294,7 +294,7 @@ Public Class ircServerWindow
     Public Function FindChildByName(ByVal Name As String) As Form
         For I As Integer = 0 To UBound(Children)
             If Children(I) IsNot Nothing AndAlso LCase(Children(I).MyChannel) = LCase(Name) Then
-                Return CType(Children(I), Form)
+                Return Children(I)
             End If
         Next
 
@@ -345,7 +345,7 @@ Public Class ircServerWindow
             End If
         Next
 
-        Return CType(Chats, Array)
+        Return Chats
     End Function
 #End Region
 

@@ -88,8 +88,7 @@ Public Class syncWinClient
 
     Function SendData(ByVal Data As String, Optional ByVal Report As Boolean = False)
         If Abort Then Exit Function
-        Dim ByteData() As Byte = New Byte(System.Text.Encoding.Default.GetByteCount(Data.ToCharArray())) {}
-        ByteData = System.Text.Encoding.Default.GetBytes(Data.ToCharArray())
+        Dim ByteData() As Byte = System.Text.Encoding.Default.GetBytes(Data.ToCharArray())
 
         If ExtraInfo = True Then
             Dim i As Integer = Client.Send(ByteData, ByteData.Length, System.Net.Sockets.SocketFlags.None)
