@@ -213,7 +213,7 @@ Partial Public Class ircChatWindow
         Globals.KillWindow("ircchatwindow", Me.Myself)
 
         Mydad.ChatSend("PART " & Me.MyChannel & " :Client chose to leave the channel." & Chr(13) & Chr(10))
-        Me.Paneleer(0)
+        Me.Paneleer(False)
         Mydad.KillChild(Me)
     End Sub
 
